@@ -1,0 +1,30 @@
+' Stand-in for the commercial Excel report component that SYRATOR is built on (see README.md):
+' the finished report, a ClosedXML workbook whose sheets are the pages. Joining documents in a
+' batch belongs to the component's own document format, which cannot be had: Save(index) keeps
+' nothing.
+Imports ClosedXML.Excel
+
+Public Class Document
+    Friend ReadOnly Book As XLWorkbook
+
+    Friend Sub New(ByVal book As XLWorkbook)
+        Me.Book = book
+    End Sub
+
+    Public Property ExcelMode As Boolean
+    Public Property DocumentName As String
+
+    ''' <summary>Drops the pages.</summary>
+    Public Sub Clear()
+        For Each sheet As IXLWorksheet In Book.Worksheets.ToList()
+            sheet.Delete()
+        Next
+    End Sub
+
+    Public Sub Close()
+        Book.Dispose()
+    End Sub
+
+    Public Sub Save(ByVal index As Integer)
+    End Sub
+End Class
