@@ -126,6 +126,7 @@ Partial Public Class PreviewDialog
         'コントロールの設定
         xvbrPreview.Owner = Me
         xvbrPreview.ShowProgressDialog = Me.ShowProgressDialog
+        xvbrPreview.ReleaseExcelTask = Me.ReleaseExcelTask
 
         'ボタンの表示／非表示を設定
         xvbrPreview.ShowPrintButton = Me.ShowPrintButton

@@ -92,6 +92,7 @@ Public Class SyraTorClass
         ' ExcelMode can be switched later through the ExcelMode method. ExcelModeType stays All
         ' unless a caller changes it on ElrezoCellReport directly.
         ElrezoCellReport.ExcelModeType = AdvanceSoftware.VBReport.ExcelModeType.All
+        ElrezoCellReport.ReportMode = ElrezoReportMode
     End Sub
     ''' <summary>
     ''' Fallback paper for the String overloads of PageAttrSize when the name is not a PaperKind

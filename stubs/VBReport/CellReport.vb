@@ -23,6 +23,7 @@ Public Class CellReport
     Public Property WaitTimeout As UInteger
     Public Property ExcelMode As Boolean
     Public Property ExcelModeType As ExcelModeType
+    Public Property ReportMode As ReportMode
     Public Property VarInsertMode As VarInsertMode
     Public Property ErrorNo As ErrorNo
     Public Property ErrorMessage As String

@@ -30,6 +30,7 @@ Namespace Wpf
         Public Property SaveFileName As String
         Public Property PrintDocumentName As String
         Public Property ProgressDescription As String()
+        Public Property ReleaseExcelTask As ReleaseExcelTask
         Public Property ShowProgressDialog As Boolean
         Public Property ShowPrintButton As Boolean
         Public Property ShowSaveButton As Boolean
