@@ -275,10 +275,7 @@ Public Class Page
     End Property
 
     ''' <summary>Name of the current page.</summary>
-    Public Property Name As String
-        Get
-            Return m_report.Run(Function() m_report.Sheet.Name)
-        End Get
+    Public WriteOnly Property Name As String
         Set(value As String)
             m_report.Run(Sub() m_report.Sheet.Name = value)
         End Set
