@@ -103,7 +103,7 @@ Public Class CellReport
     End Sub
 
     ''' <summary>Row number on the sheet of row y of the current block.</summary>
-    Private Function SheetRow(ByVal y As Integer) As Integer
+    Friend Function SheetRow(ByVal y As Integer) As Integer
         Return Origin + y + 1
     End Function
 
@@ -305,7 +305,7 @@ Public Class Page
                              m_report.Sheet.PageSetup.AddHorizontalPageBreak(m_report.Origin + height)
                          End If
                          m_report.Origin += height
-                         m_report.FindVariables(design.CopyTo(m_report.Sheet.Cell(m_report.Origin + 1, 1)).CellsUsed())
+                         m_report.FindVariables(design.CopyTo(m_report.Sheet.Cell(m_report.SheetRow(0), 1)).CellsUsed())
                      End Sub)
     End Sub
 
@@ -357,7 +357,7 @@ Public Class PageAttr
     Public Sub PrintArea(ByVal sx As Integer, ByVal sy As Integer, ByVal ex As Integer, ByVal ey As Integer)
         m_report.Run(Sub()
                          m_report.Sheet.PageSetup.PrintAreas.Clear()
-                         m_report.Sheet.PageSetup.PrintAreas.Add(m_report.Origin + sy + 1, sx + 1, m_report.Origin + ey + 1, ex + 1)
+                         m_report.Sheet.PageSetup.PrintAreas.Add(m_report.SheetRow(sy), sx + 1, m_report.SheetRow(ey), ex + 1)
                      End Sub)
     End Sub
 End Class
