@@ -4,9 +4,9 @@
 ' Report.End the design sheets are dropped so that the workbook holds the pages alone.
 ' Rows and columns are counted from 0. A variable is a design cell whose text is Keyword followed
 ' by its name; its text is cleared when the page starts and its place is kept for Cell(name).
-' Page.Next puts a fresh copy of the design below the current one, and Pos and the row members
-' then count from its top. No member throws: a failure sets ErrorNo and ErrorMessage and raises
-' Error.
+' Page.Next puts a fresh copy of the design below the current block, rows inserted into it or
+' deleted from it counted, and Pos and the row members then count from its top. No member
+' throws: a failure sets ErrorNo and ErrorMessage and raises Error.
 Imports System.Drawing
 Imports ClosedXML.Excel
 
@@ -39,6 +39,8 @@ Public Class CellReport
     Friend Sheet As IXLWorksheet
     Friend Design As IXLWorksheet
     Friend Origin As Integer
+    ''' <summary>Rows of the current block: the design's used rows, after RowInsert and RowDelete on it.</summary>
+    Friend BlockHeight As Integer
     ''' <summary>The cell or range addressed last, for the shared CellAttr and Drawing.</summary>
     Friend Target As IXLRange
     Private ReadOnly m_variables As New Dictionary(Of String, List(Of IXLCell))
@@ -145,11 +147,19 @@ Public Class CellReport
     End Sub
 
     Public Sub RowInsert(ByVal sy As Integer, Optional ByVal count As Integer = 1)
-        Run(Sub() Sheet.Row(SheetRow(sy)).InsertRowsAbove(count))
+        Run(Sub()
+                Sheet.Row(SheetRow(sy)).InsertRowsAbove(count)
+                If sy <= BlockHeight Then
+                    BlockHeight += count
+                End If
+            End Sub)
     End Sub
 
     Public Sub RowDelete(ByVal sy As Integer, Optional ByVal count As Integer = 1)
-        Run(Sub() Sheet.Rows(SheetRow(sy), SheetRow(sy) + count - 1).Delete())
+        Run(Sub()
+                Sheet.Rows(SheetRow(sy), SheetRow(sy) + count - 1).Delete()
+                BlockHeight -= Math.Max(0, Math.Min(count, BlockHeight - sy))
+            End Sub)
     End Sub
 
     ''' <summary>With one argument, remembers the row for RowPaste and RowInsertCopied.</summary>
@@ -292,19 +302,20 @@ Public Class Page
                          m_report.Design = If(String.IsNullOrEmpty(sheet), m_report.Book.Worksheet(1), m_report.Book.Worksheet(sheet))
                          m_report.Sheet = m_report.Design.CopyTo(page)
                          m_report.Origin = 0
+                         m_report.BlockHeight = If(m_report.Design.LastRowUsed(XLCellsUsedOptions.All)?.RowNumber(), 0)
                          m_report.FindVariables(m_report.Sheet.CellsUsed())
                      End Sub)
     End Sub
 
-    ''' <summary>Puts a fresh copy of the design below the current block, after a page break if asked.</summary>
+    ''' <summary>Puts a fresh copy of the design below the current block as it stands, after a page break if asked.</summary>
     Public Sub [Next](Optional ByVal pageBreak As Boolean = False)
         m_report.Run(Sub()
                          Dim design As IXLRange = m_report.Design.Range(m_report.Design.Cell(1, 1), m_report.Design.LastCellUsed(XLCellsUsedOptions.All))
-                         Dim height As Integer = design.RowCount()
                          If pageBreak Then
-                             m_report.Sheet.PageSetup.AddHorizontalPageBreak(m_report.Origin + height)
+                             m_report.Sheet.PageSetup.AddHorizontalPageBreak(m_report.Origin + m_report.BlockHeight)
                          End If
-                         m_report.Origin += height
+                         m_report.Origin += m_report.BlockHeight
+                         m_report.BlockHeight = design.RowCount()
                          m_report.FindVariables(design.CopyTo(m_report.Sheet.Cell(m_report.SheetRow(0), 1)).CellsUsed())
                      End Sub)
     End Sub
