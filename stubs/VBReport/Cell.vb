@@ -3,8 +3,10 @@
 ' to ClosedXML. CellAttr and Drawing made with New(report) act on the cell or range that the
 ' report addressed last. Pictures are placed in pixels at the first cell: two numbers give the
 ' size; four give the offsets of the top-left corner from the first cell and of the bottom-right
-' corner from the last cell; six give both, and the size wins. ClosedXML draws no shapes, so
-' AddLine and AddTextBox place nothing and the shape settings are only kept.
+' corner from the last cell; six give both, and the size wins. AddLine and AddTextBox place a
+' shape the same way, with no numbers over the whole cell or range, and keep it with the shape
+' settings of the moment; ClosedXML draws no shapes, so ViewerControl.SaveAs adds them to the
+' saved workbook (see Shape.vb).
 Imports System.Globalization
 Imports XL = ClosedXML.Excel
 
@@ -273,8 +275,22 @@ Public Class Drawing
     End Sub
 
     Public Sub AddLine(ByVal type As ShapeType, ParamArray placement As Double())
+        AddShape(type, Nothing, placement)
     End Sub
 
     Public Sub AddTextBox(ByVal type As ShapeType, ByVal text As String, ParamArray placement As Double())
+        AddShape(type, If(text, ""), placement)
+    End Sub
+
+    ''' <summary>Keeps the shape for the page; the Xlsx colours win over the Xls ones when set.</summary>
+    Private Sub AddShape(ByVal type As ShapeType, ByVal text As String, ByVal placement As Double())
+        m_report.Run(Sub()
+                         Dim target As XL.IXLRange = If(m_range, m_report.Target)
+                         m_report.Shapes.Add(New Shape With {
+                             .Sheet = target.Worksheet, .Range = target, .Type = type, .Text = text, .Placement = placement,
+                             .Style = LineStyle, .Weight = LineWeight, .FontPoint = FontPoint,
+                             .LineColor = If(LineColor.IsEmpty AndAlso LineColor2 <> 0, XL.XLColor.FromIndex(LineColor2).Color, LineColor),
+                             .FillColor = If(FillColor.IsEmpty AndAlso FillColor2 <> 0, XL.XLColor.FromIndex(FillColor2).Color, FillColor)})
+                     End Sub)
     End Sub
 End Class

@@ -41,6 +41,8 @@ Public Class CellReport
     Friend Origin As Integer
     ''' <summary>Rows of the current block: the design's used rows, after RowInsert and RowDelete on it.</summary>
     Friend BlockHeight As Integer
+    ''' <summary>Lines and text boxes for the pages, drawn when the document is saved.</summary>
+    Friend Shapes As New List(Of Shape)
     ''' <summary>The cell or range addressed last, for the shared CellAttr and Drawing.</summary>
     Friend Target As IXLRange
     Private ReadOnly m_variables As New Dictionary(Of String, List(Of IXLCell))
@@ -87,6 +89,7 @@ Public Class CellReport
         Run(Sub()
                 Book = If(design Is Nothing, New XLWorkbook(FileName), New XLWorkbook(design))
                 Designs = Book.Worksheets.Select(Function(s) s.Name).ToList()
+                Shapes = New List(Of Shape)
                 Document = Nothing
             End Sub)
     End Sub
@@ -261,7 +264,7 @@ Public Class Report
                          Next
                          m_report.Designs.Clear()
                          m_report.Sheet = Nothing
-                         m_report.Document = New Document(m_report.Book) With {.ExcelMode = m_report.ExcelMode}
+                         m_report.Document = New Document(m_report.Book, m_report.Shapes) With {.ExcelMode = m_report.ExcelMode}
                      End Sub)
     End Sub
 End Class

@@ -128,7 +128,7 @@ Public Enum LineStyle
     Dot
 End Enum
 
-''' <summary>Kind of shape; shapes are not drawn by the stand-in.</summary>
+''' <summary>Kind of shape: a line, or a rectangle.</summary>
 Public Enum ShapeType
     Line
     Rectangle

@@ -1,8 +1,9 @@
 ' Stand-in for the commercial Excel report component that SYRATOR is built on (see README.md):
 ' its WPF viewer. Showing pages on screen, the printer dialog and printing need a renderer and a
-' device, which are not rebuilt: the control draws nothing, SetPrinter answers False (no printer
-' chosen) and PrintOut prints nothing. SaveAs writes the pages as an .xlsx workbook, whatever
-' SaveKind says, since the component's own .rtp format cannot be had.
+' device, which are not rebuilt: the control draws nothing, SetPrinter answers True (the
+' stand-in's one printer, chosen without a dialog) and PrintOut prints nothing. SaveAs writes the
+' pages, their lines and text boxes too, as an .xlsx workbook, whatever SaveKind says, since the
+' component's own .rtp format cannot be had.
 Imports System.Windows
 
 Namespace Wpf
@@ -44,16 +45,17 @@ Namespace Wpf
         Public Property ViewZoom As Integer
 
         Public Function SetPrinter(ByVal showDialog As Boolean, ByVal printerName As String) As Boolean
-            Return False
+            Return True
         End Function
 
         Public Sub PrintOut()
         End Sub
 
-        ''' <summary>Writes the pages of Document to path as an .xlsx workbook.</summary>
+        ''' <summary>Writes the pages of Document, with their shapes, to path as an .xlsx workbook.</summary>
         Public Sub SaveAs(ByVal path As String)
             Try
                 Document.Book.SaveAs(path)
+                Shape.Draw(path, Document)
             Catch ex As Exception
                 ErrorMessage = ex.Message
                 RaiseEvent [Error](Me, New ReportErrorEventArgs(ErrorNo.ReportError))
