@@ -287,7 +287,7 @@ Public Class Drawing
         m_report.Run(Sub()
                          Dim target As XL.IXLRange = If(m_range, m_report.Target)
                          m_report.Shapes.Add(New Shape With {
-                             .Sheet = target.Worksheet, .Range = target, .Type = type, .Text = text, .Placement = placement,
+                             .Range = target, .Type = type, .Text = text, .Placement = placement,
                              .Style = LineStyle, .Weight = LineWeight, .FontPoint = FontPoint,
                              .LineColor = If(LineColor.IsEmpty AndAlso LineColor2 <> 0, XL.XLColor.FromIndex(LineColor2).Color, LineColor),
                              .FillColor = If(FillColor.IsEmpty AndAlso FillColor2 <> 0, XL.XLColor.FromIndex(FillColor2).Color, FillColor)})

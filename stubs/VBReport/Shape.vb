@@ -13,8 +13,7 @@ Friend Class Shape
     Private Const EmuPerPixel As Long = 9525
     Private Const EmuPerPoint As Long = 12700
 
-    Public Sheet As IXLWorksheet
-    ''' <summary>The cell or range the shape is placed on; it moves with inserted rows.</summary>
+    ''' <summary>The cell or range of the page the shape is placed on; it moves with inserted rows.</summary>
     Public Range As IXLRange
     Public Type As ShapeType
     ''' <summary>The text of a text box; Nothing for a line.</summary>
@@ -28,12 +27,12 @@ Friend Class Shape
 
     ''' <summary>Adds the shapes of the document's pages to the workbook that was saved at path.</summary>
     Public Shared Sub Draw(ByVal path As String, ByVal document As Document)
-        Dim shapes = document.Shapes.Where(Function(s) document.Book.Worksheets.Any(Function(w) w Is s.Sheet) AndAlso s.Range.RangeAddress.IsValid).ToList()
+        Dim shapes = document.Shapes.Where(Function(s) document.Book.Worksheets.Any(Function(w) w Is s.Range.Worksheet) AndAlso s.Range.RangeAddress.IsValid).ToList()
         If shapes.Count = 0 Then
             Return
         End If
         Using file As SpreadsheetDocument = SpreadsheetDocument.Open(path, True)
-            For Each page In shapes.GroupBy(Function(s) s.Sheet.Name)
+            For Each page In shapes.GroupBy(Function(s) s.Range.Worksheet.Name)
                 Dim sheet = file.WorkbookPart.Workbook.Descendants(Of DocumentFormat.OpenXml.Spreadsheet.Sheet)().First(Function(s) s.Name.Value = page.Key)
                 Dim part = CType(file.WorkbookPart.GetPartById(sheet.Id), WorksheetPart)
                 If part.DrawingsPart Is Nothing Then
@@ -50,14 +49,14 @@ Friend Class Shape
         End Using
     End Sub
 
-    Private Shared Function Emu(ByVal pixels As Double) As String
-        Return CStr(CLng(pixels * EmuPerPixel))
+    Private Shared Function Emu(ByVal pixels As Double) As Long
+        Return CLng(pixels * EmuPerPixel)
     End Function
 
     ''' <summary>A corner: column and row counted from 0, and offsets in pixels.</summary>
     Private Shared Function Marker(Of T As {DocumentFormat.OpenXml.OpenXmlCompositeElement, New})(ByVal column As Integer, ByVal x As Double, ByVal row As Integer, ByVal y As Double) As T
         Dim corner As New T()
-        corner.Append(New Xdr.ColumnId(CStr(column)), New Xdr.ColumnOffset(Emu(x)), New Xdr.RowId(CStr(row)), New Xdr.RowOffset(Emu(y)))
+        corner.Append(New Xdr.ColumnId(CStr(column)), New Xdr.ColumnOffset(CStr(Emu(x))), New Xdr.RowId(CStr(row)), New Xdr.RowOffset(CStr(Emu(y))))
         Return corner
     End Function
 
@@ -72,7 +71,7 @@ Friend Class Shape
         Dim offsets As Boolean = Placement.Length >= 4
         Dim from = Marker(Of Xdr.FromMarker)(first.ColumnNumber - 1, If(offsets, Placement(0), 0), first.RowNumber - 1, If(offsets, Placement(1), 0))
         If Placement.Length Mod 4 = 2 Then
-            Dim size As New Xdr.Extent With {.Cx = CLng(Emu(Placement(Placement.Length - 2))), .Cy = CLng(Emu(Placement(Placement.Length - 1)))}
+            Dim size As New Xdr.Extent With {.Cx = Emu(Placement(Placement.Length - 2)), .Cy = Emu(Placement(Placement.Length - 1))}
             Return New Xdr.OneCellAnchor(from, size, Element(id), New Xdr.ClientData())
         End If
         Dim [to] = If(offsets, Marker(Of Xdr.ToMarker)(last.ColumnNumber - 1, Placement(2), last.RowNumber - 1, Placement(3)),
