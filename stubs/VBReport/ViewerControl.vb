@@ -3,7 +3,7 @@
 ' device, which are not rebuilt: the control draws nothing, SetPrinter answers True (the
 ' stand-in's one printer, chosen without a dialog) and PrintOut prints nothing. SaveAs writes the
 ' pages, their lines and text boxes too, as an .xlsx workbook, whatever SaveKind says, since the
-' component's own .rtp format cannot be had.
+' component's own .rtp format cannot be had; a failed save throws to the caller.
 Imports System.Windows
 
 Namespace Wpf
@@ -51,15 +51,10 @@ Namespace Wpf
         Public Sub PrintOut()
         End Sub
 
-        ''' <summary>Writes the pages of Document, with their shapes, to path as an .xlsx workbook.</summary>
+        ''' <summary>Writes the pages of Document, with their shapes, to path as an .xlsx workbook; throws when it cannot.</summary>
         Public Sub SaveAs(ByVal path As String)
-            Try
-                Document.Book.SaveAs(path)
-                Shape.Draw(path, Document)
-            Catch ex As Exception
-                ErrorMessage = ex.Message
-                RaiseEvent [Error](Me, New ReportErrorEventArgs(ErrorNo.ReportError))
-            End Try
+            Document.Book.SaveAs(path)
+            Shape.Draw(path, Document)
         End Sub
     End Class
 End Namespace
