@@ -2,8 +2,8 @@
 ' a line or text box kept by Drawing.AddLine or AddTextBox. ClosedXML draws no shapes, so once
 ' ClosedXML has written the workbook, Draw adds them to the drawings of their pages with the
 ' Open XML SDK: a line shape for ShapeType.Line, a rectangle for Rectangle, a text box's text in
-' it. Lines are black and shapes unfilled unless a colour was set. A shape whose page was
-' dropped, or whose cells were deleted, is not drawn.
+' it. Lines are black and shapes unfilled unless a colour was set. A shape with no cell (added
+' after a failed Cell), whose page was dropped, or whose cells were deleted, is not drawn.
 Imports ClosedXML.Excel
 Imports DocumentFormat.OpenXml.Packaging
 Imports A = DocumentFormat.OpenXml.Drawing
@@ -27,7 +27,7 @@ Friend Class Shape
 
     ''' <summary>Adds the shapes of the document's pages to the workbook that was saved at path.</summary>
     Public Shared Sub Draw(ByVal path As String, ByVal document As Document)
-        Dim shapes = document.Shapes.Where(Function(s) document.Book.Worksheets.Any(Function(w) w Is s.Range.Worksheet) AndAlso s.Range.RangeAddress.IsValid).ToList()
+        Dim shapes = document.Shapes.Where(Function(s) s.Range IsNot Nothing AndAlso document.Book.Worksheets.Any(Function(w) w Is s.Range.Worksheet) AndAlso s.Range.RangeAddress.IsValid).ToList()
         If shapes.Count = 0 Then
             Return
         End If
