@@ -1702,7 +1702,7 @@ Public Class SyraTorClass
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub XlsxReport1_Error(ByVal sender As System.Object, ByVal e As AdvanceSoftware.VBReport.ReportErrorEventArgs) Handles ElrezoCellReport.Error
+    Private Sub ElrezoCellReport_Error(ByVal sender As System.Object, ByVal e As AdvanceSoftware.VBReport.ReportErrorEventArgs) Handles ElrezoCellReport.Error
         ' Error number 37 is dropped without any message. Every other number opens a modal message
         ' box with the number from the event and the text from ElrezoCellReport.ErrorMessage, and
         ' the calling thread waits until the box is closed. Nothing is thrown from here, so
