@@ -987,17 +987,17 @@ Public Class SyraTorClass
         ElrezoCellReport.Pos(sx, sy, ex, ey).Attr.LineTop(lineStyle, color)
     End Sub
 
-    Public Overloads Function VarCheck(ByVal strVarName As String) As Boolean
+    Public Function VarCheck(ByVal strVarName As String) As Boolean
         Return ElrezoCellReport.VarCheck(strVarName)
     End Function
 
-    Public Overloads Function GetVarNamePos(ByVal strVarName As String, ByVal intPoint As Integer) As System.Drawing.Point
+    Public Function GetVarNamePos(ByVal strVarName As String, ByVal intPoint As Integer) As System.Drawing.Point
         Return ElrezoCellReport.GetVarNamePos(strVarName, intPoint)
     End Function
     '-------------------------------------------------------------------------------
     ' セル　セル名称指定　属性
     '-------------------------------------------------------------------------------
-    Public Function [Cell](ByVal CellName As String) As AdvanceSoftware.VBReport.Cell
+    Public Function Cell(ByVal CellName As String) As AdvanceSoftware.VBReport.Cell
         ' Returns the library's Cell so callers can reach members that are not wrapped here.
         ' Changes made through it go to the same report as the wrapper methods.
         Return ElrezoCellReport.Cell(CellName)
@@ -1006,7 +1006,7 @@ Public Class SyraTorClass
     '-------------------------------------------------------------------------------
     ' セル　セル名称+オフセット指定　属性
     '-------------------------------------------------------------------------------
-    Public Function [Cell](ByVal CellName As String, ByVal cx As Integer, ByVal cy As Integer) As AdvanceSoftware.VBReport.Cell
+    Public Function Cell(ByVal CellName As String, ByVal cx As Integer, ByVal cy As Integer) As AdvanceSoftware.VBReport.Cell
         Return ElrezoCellReport.Cell(CellName, cx, cy)
     End Function
 
